@@ -15,7 +15,7 @@ Public Class frmMain
             cmdRelaunch.Enabled = False
             Exit Sub
         End If
-        SCCurrVer = "0"
+        SCCurrVer = 0
         Try
             ' Writes the same URL-LF-version layout the Load handler reads back.
             IO.File.WriteAllText(AppPath & "scu.dat", URL & vbLf & SCCurrVer)
@@ -59,7 +59,7 @@ Public Class frmMain
         AppPath = System.IO.Path.GetDirectoryName(Application.ExecutablePath) & "\"
         ' An empty URL is the signal cmdReset_Click uses to refuse the reset.
         URL = ""
-        SCCurrVer = "0"
+        SCCurrVer = 0
         Try
             Dim sr As New IO.StreamReader(AppPath & "scu.dat")
             Dim data As String = sr.ReadToEnd
