@@ -65,7 +65,7 @@ Public Class frmMain
             Dim data As String = sr.ReadToEnd
             sr.Dispose()
             ' Splitting on LF only leaves a CR on CRLF files, which Trim removes.
-            Dim dt() As String = data.Split(New Char() {Chr(10)}, StringSplitOptions.None)
+            Dim dt() As String = data.Split(New Char() {ControlChars.Lf}, StringSplitOptions.None)
             If dt.Length >= 1 Then URL = dt(0).Trim
             ' Assigning text to the Double converts it; a non-numeric second line throws into the
             ' Catch, but URL is already kept.
