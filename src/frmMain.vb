@@ -65,11 +65,11 @@ Public Class frmMain
             Dim data As String = sr.ReadToEnd
             sr.Dispose()
             ' Splitting on LF only leaves a CR on CRLF files, which Trim removes.
-            Dim dt() As String = data.Split(New Char() {ControlChars.Lf}, StringSplitOptions.None)
-            If dt.Length >= 1 Then URL = dt(0).Trim
+            Dim lines() As String = data.Split(New Char() {ControlChars.Lf}, StringSplitOptions.None)
+            If lines.Length >= 1 Then URL = lines(0).Trim
             ' Assigning text to the Double converts it; a non-numeric second line throws into the
             ' Catch, but URL is already kept.
-            If dt.Length >= 2 Then SCCurrVer = dt(1).Trim
+            If lines.Length >= 2 Then SCCurrVer = lines(1).Trim
         Catch
             'eat it
         End Try
